@@ -61,7 +61,13 @@ Public Class Form1
         If ret = 0 Then
             ' A new list per run keeps earlier lines from being sent again.
             RecDatas = New ArrayList  '印字データの読み込み
-            ReadDataFile()
+            Try
+                ReadDataFile()
+            Catch ex As Exception
+                MLComponent.ClosePort()
+                MsgBox("データファイル読み込みで例外発生 " & ex.Message.Replace(vbCrLf, " "))
+                Return
+            End Try
 
             StatusText.Text = ""
             ' i is 1-based, so item i-1 is read. With an empty data file no label is sent, but the

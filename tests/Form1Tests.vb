@@ -69,13 +69,15 @@ Public Class Form1Tests
         Press("XYZ:1")
         Press("LAN:127.0.0.1,1")
         Press("LAN:127.0.0.1", protocol:=1)
+        Press("LAN:127.0.0.1", dataFile:="")
         Press("LAN:127.0.0.1")
 
-        Assert.Equal(4, Messages.Count)
+        Assert.Equal(5, Messages.Count)
         Assert.StartsWith("プロパティ設定で例外発生", Messages(0))
         Assert.StartsWith("プロパティ設定で例外発生", Messages(1))
         Assert.Equal("OpenPortでエラー発生, ret=1", Messages(2))
         Assert.Equal("ステータス応答がありません。ret=1", Messages(3))
+        Assert.StartsWith("データファイル読み込みで例外発生", Messages(4))
         Assert.Equal({"NAME=A PRICE=1", "NAME=B PRICE=2"}, StopPrinter())
     End Sub
 
@@ -84,9 +86,9 @@ Public Class Form1Tests
     End Function
 
     ' 画面に入力して 発行 を押す
-    Private Sub Press(ByVal setting As String, Optional ByVal protocol As Integer = 0, Optional ByVal layoutFile As String = Nothing)
+    Private Sub Press(ByVal setting As String, Optional ByVal protocol As Integer = 0, Optional ByVal layoutFile As String = Nothing, Optional ByVal dataFile As String = Nothing)
         Find("LayoutFileName").Text = If(layoutFile, Layout)
-        Find("DataFileName").Text = Data
+        Find("DataFileName").Text = If(dataFile, Data)
         Find("Setting").Text = setting
         Find("Protocol").SelectedIndex = protocol
         Find("Button3").PerformClick()
