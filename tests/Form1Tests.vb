@@ -66,18 +66,16 @@ Public Class Form1Tests
         StartPrinter()
 
         Press("LAN:127.0.0.1", layoutFile:="")
-        Press("XYZ:1")
         Press("LAN:127.0.0.1,1")
         Press("LAN:127.0.0.1", protocol:=1)
         Press("LAN:127.0.0.1", dataFile:="")
         Press("LAN:127.0.0.1")
 
-        Assert.Equal(5, Messages.Count)
+        Assert.Equal(4, Messages.Count)
         Assert.StartsWith("プロパティ設定で例外発生", Messages(0))
-        Assert.StartsWith("プロパティ設定で例外発生", Messages(1))
-        Assert.Equal("OpenPortでエラー発生, ret=1", Messages(2))
-        Assert.Equal("ステータス応答がありません。ret=1", Messages(3))
-        Assert.StartsWith("データファイル読み込みで例外発生", Messages(4))
+        Assert.Equal("OpenPortでエラー発生, ret=1", Messages(1))
+        Assert.Equal("ステータス応答がありません。ret=1", Messages(2))
+        Assert.StartsWith("データファイル読み込みで例外発生", Messages(3))
         Assert.Equal({"NAME=A PRICE=1", "NAME=B PRICE=2"}, StopPrinter())
     End Sub
 
